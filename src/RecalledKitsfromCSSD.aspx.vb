@@ -71,4 +71,9 @@ Partial Public Class CSSD_RecalledKitsfromCSSD
         loadRecalledKits()
     End Sub
 
+    Protected Sub grdResults_PageIndexChanging(sender As Object, e As GridViewPageEventArgs) Handles grdResults.PageIndexChanging
+        grdResults.PageIndex = e.NewPageIndex
+        loadRecalledKits()
+    End Sub
+
 End Class

@@ -12,6 +12,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class cssd_recalledkitsfromcssd_aspx
         Inherits Global.CSSD_RecalledKitsfromCSSD
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -252,9 +253,10 @@ Namespace ASP
             Dim container As IDataItemContainer
             Dim lbl As Label = DirectCast(sender, Label)
             container = DirectCast(lbl.BindingContainer, IDataItemContainer)
-            ' DataItemIndex counts across the whole data source, not the current page. With a
-            ' PageSize of 10, the first row of page 2 shows 11.
-            lbl.Text = Convert.ToString(container.DataItemIndex + 1, Globalization.CultureInfo.CurrentCulture)
+            ' The row's place on its page, after the rows of the pages before it (Mono's GridView
+            ' counts DataItemIndex from each page's start). With a PageSize of 10, the first row
+            ' of page 2 shows 11.
+            lbl.Text = Convert.ToString(grdResults.PageIndex * grdResults.PageSize + container.DisplayIndex + 1, System.Globalization.CultureInfo.CurrentCulture)
         End Sub
 
         <DebuggerNonUserCode()>
