@@ -46,7 +46,7 @@ Partial Public Class CSSD_RecalledKitsfromCSSD
         End If
 
 
-        If reqFromdate > reqTodate Then
+        If reqFromdate > reqTodate OrElse (reqFromdate = Date.MinValue AndAlso reqTodate <> Date.MinValue) Then
             _genfun.RunScript(Me, "ShowError('Error','Please select a valid date range.');", True)
             grdResults.DataSource = Nothing
             grdResults.DataBind()

@@ -103,12 +103,16 @@ Public Class PageTests
     End Sub
 
     <Fact>
-    Public Sub FromLaterThanToShowsAnErrorAndEmptiesTheGrid()
+    Public Sub FromLaterThanToOrMissingShowsAnErrorAndEmptiesTheGrid()
         Dim client As HttpClient = SignedIn()
         Dim html As String = PostBack(client, GetPage(client), "20/03/2003", "10/03/2003")
 
         Assert.Contains("ShowError('Error','Please select a valid date range.');", html)
         Assert.Contains("$('#infodiv').show();$('#divItemSelection').hide();", html)
+        Assert.DoesNotContain("id=""grdResults""", html)
+
+        html = PostBack(client, html, "", "10/03/2003")
+        Assert.Contains("ShowError('Error','Please select a valid date range.');", html)
         Assert.DoesNotContain("id=""grdResults""", html)
     End Sub
 
